@@ -26,6 +26,7 @@ Partial Public Class SearchForm
         Dim searchList = _businessClassFactory.GetItem(targetTypeName)
         Me.DataContext = searchList
         _bizService = _businessServiceClassFactory.GetItem(targetTypeName)
+        MyBase.Show()
     End Sub
 
 
@@ -46,7 +47,7 @@ Partial Public Class SearchForm
 
     Public ReadOnly Property Filter As IFilter
         Get
-            Return Nothing
+            Return searchDataForm.CurrentItem
         End Get
     End Property
 End Class
